@@ -1,6 +1,6 @@
 Imports System.Runtime.InteropServices
 
-Module functions
+Public Module functions
 
     ''' <summary>
     ''' Retourne un string permettant d'obtenir le lien vers le bureau de l'utilisateur courant.
