@@ -155,10 +155,9 @@ Public Module functions
             Return "00:00:00"
         End If
 
-        ' TimeSpan.Hours is only the hour part within a day, so whole days are dropped. For
-        ' example, 3725 gives "01:02:05" and 90061 (one day plus 3661 seconds) gives "01:01:01".
+        ' The hours count whole days too: 3725 gives "01:02:05" and 90061 gives "25:01:01".
         ts = TimeSpan.FromSeconds(val)
-        hr = ts.Hours
+        hr = ts.Days * 24 + ts.Hours
         mn = ts.Minutes
         sc = ts.Seconds
 

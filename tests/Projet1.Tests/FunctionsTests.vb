@@ -41,6 +41,7 @@ Public Class FunctionsTests
     <Fact>
     Public Sub TimeToStringFormatsSecondsAsHoursMinutesSeconds()
         Assert.Equal("01:02:05", timeToString(3725))
+        Assert.Equal("25:01:01", timeToString(90061))
         Assert.Equal("00:00:00", timeToString(-1))
     End Sub
 
