@@ -36,7 +36,7 @@ Public Module functions
             For index = 0 To text.Length - 1
                 ' Keeps a character only if it appears somewhere in ValidChars, in its original
                 ' order. For example, "a-b!" with ValidChars "ab" gives "ab".
-                If ValidChars.IndexOf(text.Substring(index, 1)) >= 0 Then
+                If ValidChars.IndexOf(text.Chars(index)) >= 0 Then
                     character = character & text.Substring(index, 1)
                 End If
             Next

@@ -17,6 +17,7 @@ Public Class FunctionsTests
     <Fact>
     Public Sub FilterStringKeepsAllowedCharactersOrReturnsTheTextOnError()
         Assert.Equal("ab", FilterString("a-b!", "ab"))
+        Assert.Equal("ab", FilterString("a" & ChrW(&HAD) & "b", "ab"))
         Assert.Equal("a-b!", FilterString("a-b!", Nothing))
     End Sub
 
