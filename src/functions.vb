@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 Public Module functions
 
     ''' <summary>
