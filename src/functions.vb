@@ -12,7 +12,7 @@ Public Module functions
         If SpecialFolder.Substring(SpecialFolder.Length - 1, 1) <> "\" Then
             SpecialFolder = SpecialFolder & "\"
         End If
-        getSpecialFolder = SpecialFolder
+        GetSpecialFolder = SpecialFolder
 
     End Function
     ''' <summary>
