@@ -27,20 +27,20 @@ Public Module functions
 
         Try
             'Valid characters
-            Dim character As String, index As Integer
+            Dim filtered As String, index As Integer
 
-            character = ""
+            filtered = ""
 
             For index = 0 To text.Length - 1
                 ' Keeps a character only if it appears somewhere in ValidChars, in its original
                 ' order. For example, "a-b!" with ValidChars "ab" gives "ab".
                 If ValidChars.IndexOf(text.Chars(index)) >= 0 Then
-                    character = character & text.Substring(index, 1)
+                    filtered = filtered & text.Substring(index, 1)
                 End If
             Next
 
             'Save it
-            FilterString = character
+            FilterString = filtered
         Catch exp As Exception
             ' On any exception, for instance when text or ValidChars is Nothing, the input is
             ' returned unfiltered.
